@@ -498,6 +498,7 @@ Module Startup
 		If LCase(Settings.Read("version")) <> Version Then
 			quotes = New Quotes
 			Settings.Save("version", Version)
+			SaveQuoteFileHelper("wisdom.txt")
 			quotes.AddFile(AppDomain.CurrentDomain.BaseDirectory & "files\wisdom.txt")
 			Wizard.Show("wizard_init.xml")
 			Settings.SetQuotesOnStartup(True)
