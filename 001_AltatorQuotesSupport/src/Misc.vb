@@ -4,10 +4,15 @@
 Public Class Misc
 
     ''' <summary>
-    ''' Opens a web or mail address, a document or a program as the desktop opens it.
+    ''' Opens a web or mail address, a document or a program as the desktop opens it. Mono's
+    ''' shell start does not reach the desktop's opener on Linux, so that is called there.
     ''' </summary>
     Public Sub StartProgram(ByVal target As String)
-        Process.Start(target)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & target & """")
+        Else
+            Process.Start(target)
+        End If
     End Sub
 
     ''' <summary>

@@ -60,7 +60,14 @@ Namespace Global.AltaTor.Quotes.UI
             mStepStarted = DateTime.Now
             mTimer_Tick(Me, EventArgs.Empty)
             MyBase.Show()
-            If activate Then Me.Activate()
+            If activate Then
+                Dim Deadline As DateTime = DateTime.Now.AddSeconds(2)
+                Me.Activate()
+                ' A window manager makes it the active window a moment later, not at once.
+                Do While Form.ActiveForm IsNot Me And DateTime.Now < Deadline
+                    Application.DoEvents()
+                Loop
+            End If
             mTimer.Start()
         End Sub
 
