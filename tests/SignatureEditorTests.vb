@@ -27,6 +27,20 @@ Public Class SignatureEditorTests
     End Sub
 
     <Fact>
+    Public Sub ChoosingAQuoteFileInTheListGivesTheSignatureItsOwnQuotes()
+        Dim Editor As frmSignature
+        Fresh("A saying.")
+        Call New Signature().Add(TempFolder() & "/Mine", "", "", "")
+        Editor = frmSignature.Singleton()
+
+        Editor.cmbQuotesFiles.SelectedIndex = 1
+        Assert.Equal(FilesFolder & "mine.txt", New Signature().QuoteFile(1))
+        Editor.cmbQuotesFiles.SelectedIndex = 0
+        Assert.Equal("", New Signature().QuoteFile(1))
+        Editor.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyOrTakenNameIsRefused()
         Dim Dialog As frmSaveSignature
         Fresh()

@@ -335,7 +335,8 @@ Public Class frmSignature
 
         Try
             If Not mSettingsmenus Then
-                If Me.cmbQuotesFiles.SelectedIndex > 1 Then
+                ' The list has no separator, so its quote files start at index 1.
+                If Me.cmbQuotesFiles.SelectedIndex > 0 Then
                     lSignature.QuoteFile(mIndex) = AppDomain.CurrentDomain().BaseDirectory & "files\" & Me.cmbQuotesFiles.Text
                 Else
                     lSignature.QuoteFile(mIndex) = ""
