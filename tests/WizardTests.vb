@@ -52,6 +52,7 @@ Public Class WizardTests
     Public Sub KeysScrollPastSixItemsAndAnswerTheOneUnderTheCursor()
         Dim Result As New Xml.XmlDocument
         Dim Wizard As Pages = Pages.Singleton()
+        Fresh()
         AddHandler Wizard.Finished, Sub(Results) Result.LoadXml(Results)
         WhenShown(Of frmWizard)(Sub(Form)
                                     Press(Form, Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down)
@@ -73,6 +74,7 @@ Public Class WizardTests
         Dim Wizard As Pages = Pages.Singleton()
         AddHandler Wizard.Finished, Sub(Results) Result.LoadXml(Results)
         AddHandler Wizard.TextClicked, Sub(Identifier) Callback = Identifier
+        Fresh()
         WhenShown(Of frmWizard)(Sub(Form)
                                     Click(Form.lbl2)
                                     Click(Form.lblNext)
