@@ -58,13 +58,17 @@ Public Class WizardTests
                                     Press(Form, Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down)
                                     Assert.Equal("Item 3", Form.lbl1.Text)
                                     Assert.True(Form.lblUp.Visible)
+                                    Press(Form, Keys.Space, Keys.Right)
+                                    ' The next page starts at its own first question.
+                                    Assert.Equal("Other", Form.lbl1.Text)
                                     Press(Form, Keys.Space, Keys.Enter)
                                 End Sub)
 
-        Wizard.Show("<Wizards><Wizard Name='Test'><Page Type='Check' ID='List'>" & String.Concat(Enumerable.Range(1, 8).Select(Function(Item) "<Question Value='" & Item & "'>Item " & Item & "</Question>")) & "</Page></Wizard></Wizards>", "Test")
+        Wizard.Show("<Wizards><Wizard Name='Test'><Page Type='Check' ID='List'>" & String.Concat(Enumerable.Range(1, 8).Select(Function(Item) "<Question Value='" & Item & "'>Item " & Item & "</Question>")) &
+                    "<Page Type='Check' ID='Short'><Question Value='9'>Other</Question></Page></Page></Wizard></Wizards>", "Test")
 
-        Assert.Equal("8", CType(Result.SelectSingleNode("//Question[@Answer='True']"), Xml.XmlElement).GetAttribute("Value"))
-        Assert.Equal(1, Result.SelectNodes("//Question[@Answer]").Count)
+        Assert.Equal({"8", "9"}, Result.SelectNodes("//Question[@Answer='True']").Cast(Of Xml.XmlElement)().Select(Function(Item) Item.GetAttribute("Value")))
+        Assert.Equal(2, Result.SelectNodes("//Question[@Answer]").Count)
     End Sub
 
     <Fact>

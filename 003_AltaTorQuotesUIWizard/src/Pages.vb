@@ -218,6 +218,8 @@ Public Class Pages
     Public Sub NextPage()
         If Not mWizardPage.SelectSingleNode("Page") Is Nothing Then
             mPageNumber += 1
+            ' A new page is shown from its first question, whatever the last one was scrolled to.
+            mCheckListNumber = 0
             mWizardPage = mWizardPage.SelectSingleNode("Page")
             SetHeaderAndDescription(CType(mWizardPage, XmlElement))
             ResetNavigationButtons()
@@ -234,6 +236,7 @@ Public Class Pages
     Public Sub FormerPage()
         If mWizardPage.ParentNode.Name = "Page" Then
             mPageNumber -= 1
+            mCheckListNumber = 0
             mWizardPage = mWizardPage.ParentNode()
             SetHeaderAndDescription(CType(mWizardPage, XmlElement))
             ResetNavigationButtons()
