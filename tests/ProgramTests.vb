@@ -128,6 +128,8 @@ Public Class ProgramTests
     <Fact>
     Public Sub CheckForUpdatesTellsOfTheNewerVersionAndOpensTheUpdatePage()
         Dim Text As Label
+        Dim VersionPage As String = Environment.GetEnvironmentVariable("HOME") & "/www/quotes/version.xml"
+        Dim Page As String = File.ReadAllText(VersionPage)
         Fresh()
 
         CheckUpdates()
@@ -139,6 +141,12 @@ Public Class ProgramTests
         For Each Item As TaskBarNotifier In Application.OpenForms.OfType(Of TaskBarNotifier)().ToArray()
             Item.Close()
         Next
+
+        ' An older version with a two-digit part is no update.
+        File.WriteAllText(VersionPage, "<Quotes version=""0.9.12.0""/>")
+        CheckUpdates()
+        File.WriteAllText(VersionPage, Page)
+        Assert.Single(Application.OpenForms.OfType(Of TaskBarNotifier)()).Close()
     End Sub
 
     <Fact>

@@ -589,15 +589,15 @@ Module Startup
 	End Property
 
 	Private Function UpdateAvailable(ByRef latestVersion As String) As Boolean
-		Dim Ver As String
-		Dim newversion As String
+		Dim Ver As System.Version
+		Dim newversion As System.Version
 
-		Ver = Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString.Replace(".", "")
+		Ver = Reflection.Assembly.GetExecutingAssembly.GetName.Version
 
 		Dim xmlDoc As New XmlDocument
 		Dim Updatenode As XmlElement
 		' Any failure here makes the function return False: no network, a missing Quotes element,
-		' or a CInt overflow. latestVersion may still have been set when that happens.
+		' or a version that does not parse. latestVersion may still have been set when that happens.
 		Try
 			Dim ReaderSettings As New XmlReaderSettings
 			ReaderSettings.DtdProcessing = DtdProcessing.Prohibit
@@ -607,12 +607,10 @@ Module Startup
 			If Not xmlDoc Is Nothing Then
 				Updatenode = CType(xmlDoc.SelectSingleNode("Quotes"), XmlElement)
 				latestVersion = Updatenode.GetAttribute("version")
-				newversion = latestVersion.Replace(".", "")
+				newversion = New System.Version(latestVersion)
 
-				If IsNumeric(Ver) And IsNumeric(newversion) Then
-					If CInt(Ver) < CInt(newversion) Then
-						Return True
-					End If
+				If Ver < newversion Then
+					Return True
 				End If
 			End If
 		Catch ex As Exception

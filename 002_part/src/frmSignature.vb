@@ -180,13 +180,16 @@ Public Class frmSignature
 
     End Sub
 
-    Private Sub CheckSaved()
+    Private Function CheckSaved() As Boolean
 
-        SaveSignature()
+        Return SaveSignature()
 
-    End Sub
+    End Function
 
-    Private Sub SaveSignature()
+    ''' <summary>
+    ''' False when saving failed, so callers keep the signature in the editor.
+    ''' </summary>
+    Private Function SaveSignature() As Boolean
 
         Dim lSignature As New AltaTor.Quotes.Data.Signature
         Dim lSignatureName, lFilePath As String
@@ -212,16 +215,20 @@ Public Class frmSignature
                         Else
                             lSignature.Save(mIndex, Me.HTMLSignature.InnerHtml, Me.HTMLSignature.InnerText, gQuote)
                         End If
+                    Else
+                        lDialog.Dispose()
                     End If
                 Else
                     lSignature.Save(mIndex, Me.HTMLSignature.InnerHtml, Me.HTMLSignature.InnerText, gQuote)
                 End If
             End If
+            Return True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
+            Return False
         End Try
 
-    End Sub
+    End Function
 
     Private Sub ConnectHelper(ByVal Type As Signature.eMailerType)
 
@@ -229,7 +236,7 @@ Public Class frmSignature
         Dim lIndex As Integer
 
         ' Saves the current edits before the editor is overwritten with the default text.
-        CheckSaved()
+        If Not CheckSaved() Then Exit Sub
         Me.HTMLSignature.InnerHtml = mDefaultSignature
         lIndex = lSignature.Add(Type, mDefaultSignature, Me.HTMLSignature.InnerText, gQuote)
         ' If Add returns 0 or less, mIndex and the lists are left unchanged.
@@ -255,11 +262,16 @@ Public Class frmSignature
     Private Sub InsertQuote()
 
         Dim lOldValue As String
+        Dim lOldData As New DataObject
+        Dim lFormat As String
 
         If Clipboard.GetDataObject IsNot Nothing Then
             If Clipboard.GetDataObject().GetDataPresent(DataFormats.Text) Then
                 lOldValue = CStr(Clipboard.GetDataObject().GetData(DataFormats.Text))
             End If
+            For Each lFormat In Clipboard.GetDataObject().GetFormats(False)
+                lOldData.SetData(lFormat, Clipboard.GetDataObject().GetData(lFormat))
+            Next
         End If
         ' The same literal is HTML-encoded in mDefaultSignature. Pasting it as text puts the
         ' placeholder into the editor that has focus.
@@ -267,12 +279,12 @@ Public Class frmSignature
         ' SendWait returns only after the paste is handled, so the clipboard is not restored too
         ' early.
         SendKeys.SendWait("^v")
-        ' Puts back the user's previous clipboard text. If there was none, the clipboard is left
-        ' empty.
+        ' Puts back the user's previous clipboard text. If there was none, whatever else it held
+        ' goes back, or the clipboard is left empty.
         If lOldValue IsNot Nothing Then
             System.Windows.Forms.Clipboard.SetDataObject(lOldValue)
         Else
-            System.Windows.Forms.Clipboard.SetDataObject("")
+            System.Windows.Forms.Clipboard.SetDataObject(lOldData)
         End If
 
     End Sub
@@ -356,7 +368,7 @@ Public Class frmSignature
 
         Try
             ' Saves before mIndex changes, so the edits go to the signature that was being shown.
-            CheckSaved()
+            If Not CheckSaved() Then Exit Sub
             lMenuItem = CType(sender, MenuItem)
             ' Submenu items are added in order 1..Count by AddSignatures, so position plus one is
             ' the signature index.
@@ -376,8 +388,12 @@ Public Class frmSignature
 
         Try
             If Not mSelectingSignature Then
-                ' Saves the outgoing signature before mIndex is changed to the new selection.
-                CheckSaved()
+                ' Saves the outgoing signature before mIndex is changed to the new selection. If that
+                ' fails, the list goes back to the signature in the editor.
+                If Not CheckSaved() Then
+                    ChangeSelectedSignature()
+                    Exit Sub
+                End If
                 mIndex = Me.lstSignatures.SelectedIndex + 1
                 Me.HTMLSignature.InnerHtml = Signature.Read(Data.Signature.eSignatureType.Html, mIndex)
                 AddQuoteMenuAndDrops()
@@ -417,8 +433,8 @@ Public Class frmSignature
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Try
             ' Saves before closing, so unsaved edits are kept or the user is asked to name a new
-            ' signature.
-            CheckSaved()
+            ' signature. The form stays open when saving fails.
+            If Not CheckSaved() Then Exit Sub
             Me.Close()
             Me.Dispose()
         Catch ex As Exception
