@@ -400,9 +400,9 @@ Public Class Pages
     ''' shows the control type named by the page's Type attribute.
     ''' </summary>
     Private Sub ReOrderCheckRadioList()
-        Dim Bolded As Boolean
-        Dim Ccolorama As String
-        Dim CCsaver As Single
+        Dim Answered As Boolean
+        Dim FontFamilyName As String
+        Dim FontSize As Single
         Dim node As XmlElement = CType(mWizardPage, XmlElement)
 
         Dim mElement As XmlElement
@@ -439,33 +439,33 @@ Public Class Pages
 
                     ' Keeps the label's font family and replaces only the size and style: 8
                     ' for Size="Small", otherwise 14.25.
-                    Ccolorama = CType(mLabelCollection(i), Label).Font.FontFamily.Name
+                    FontFamilyName = CType(mLabelCollection(i), Label).Font.FontFamily.Name
                     'Set the right font size
                     If mElement.GetAttribute("Size") = "Small" Then
-                        CCsaver = 8
+                        FontSize = 8
 
                     Else
-                        CCsaver = 14.25
+                        FontSize = 14.25
 
                     End If
                     'Set Font
-                    CType(mLabelCollection(i), Label).Font = New Font(Ccolorama, CCsaver, System.Drawing.FontStyle.Regular)
+                    CType(mLabelCollection(i), Label).Font = New Font(FontFamilyName, FontSize, System.Drawing.FontStyle.Regular)
                     ' ToLower is needed because GiveAnswer stores "True" rather than "true".
                     If mElement.GetAttribute("Answer").ToLower = "true" Then
-                        Bolded = True
+                        Answered = True
                     Else
-                        Bolded = False
+                        Answered = False
                     End If
 
                     'Set the font if it is a link or CallBack
                     If mElement.GetAttribute("Link").Length > 0 Then
-                        CType(mLabelCollection(i), Label).Font = New Font(Ccolorama, CCsaver, System.Drawing.FontStyle.Underline)
+                        CType(mLabelCollection(i), Label).Font = New Font(FontFamilyName, FontSize, System.Drawing.FontStyle.Underline)
 
                     End If
                     ' Items with a Link or a Callback are underlined, and this replaces the
                     ' regular style set above.
                     If mElement.GetAttribute("Callback").Length > 0 Then
-                        CType(mLabelCollection(i), Label).Font = New Font(Ccolorama, CCsaver, System.Drawing.FontStyle.Underline)
+                        CType(mLabelCollection(i), Label).Font = New Font(FontFamilyName, FontSize, System.Drawing.FontStyle.Underline)
 
                     End If
 
@@ -478,7 +478,7 @@ Public Class Pages
                                 CType(mCheckBoxCollection(i), System.Windows.Forms.CheckBox).visible = False
 
                             Else
-                                CType(mCheckBoxCollection(i), System.Windows.Forms.CheckBox).Checked = Bolded
+                                CType(mCheckBoxCollection(i), System.Windows.Forms.CheckBox).Checked = Answered
                             End If
                         Case "Radio"
                             If mElement.GetAttribute("Text") = "true" Then
@@ -486,7 +486,7 @@ Public Class Pages
                                 CType(mRadioButtonCollection(i), System.Windows.Forms.RadioButton).visible = False
 
                             Else
-                                CType(mRadioButtonCollection(i), System.Windows.Forms.RadioButton).Checked = Bolded
+                                CType(mRadioButtonCollection(i), System.Windows.Forms.RadioButton).Checked = Answered
                             End If
                     End Select
 
@@ -563,10 +563,7 @@ Public Class Pages
         ' The images are embedded resources named with this prefix plus the file name.
         Dim thestream As Stream = Assembly.GetCallingAssembly.GetManifestResourceStream("AltaTor.Quotes.UI.Wizard." & BitmapName)
 
-        Dim BitBetty As Bitmap
-
-        BitBetty = CType(Image.FromStream(thestream), Bitmap)
-        Return BitBetty
+        Return CType(Image.FromStream(thestream), Bitmap)
 
     End Function
 
