@@ -291,7 +291,6 @@ Module Startup
 
 	Public Sub ChangeQuote()
 		Dim MySignature As New Signature
-		Dim Settings As New Settings
 		Dim count As Integer
 
 		'Change text in Outlook signature
@@ -383,7 +382,6 @@ Module Startup
 		Dim HasSignature As Boolean
 		Dim Clip As New DataObject
 		Dim ClipPut As New DataObject
-		Dim Quotes As New Quotes
 		Dim Signature As New Signature
 		Dim Text As String
 		Dim Html As String
@@ -538,7 +536,6 @@ Module Startup
 
 	Private Function GetQuote() As String
 		Dim Quotes As New Quotes
-		Dim Settings As New Settings
 
 		GetQuote = Quotes.Read(gQuoteFile, gQuotePos)
 

@@ -35,7 +35,6 @@ Public Class frmSignature
 
         Try
             Dim lSignature As Data.Signature = New AltaTor.Quotes.Data.Signature()
-            Dim lQuotes As New ArrayList
             Me.ShowInTaskbar = False
             Me.Icon = New System.Drawing.Icon(AppDomain.CurrentDomain.BaseDirectory & "quotes.ico")
             Me.HTMLSignature.ToolbarDock = DockStyle.Fill
@@ -513,7 +512,7 @@ Public Class frmSignature
 
     Private Sub mnuThunderbird_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThunderbird.Click
         Try
-            ConnectHelper(Data.Signature.eMailerType.ThunderBird)
+            ConnectHelper(Data.Signature.eMailerType.Thunderbird)
             ChangeSelectedSignature()
             AddQuoteMenuAndDrops()
         Catch ex As Exception
